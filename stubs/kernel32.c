@@ -1,13 +1,13 @@
 /*
  * Stand-in for the Windows DLL kernel32, which this machine lacks: only GetTickCount, which
  * Utils.vb (Msec.gClock) declares from "kernel32". It gives the milliseconds of a monotonic clock,
- * wrapping as a 32-bit count does; Utils.vb declares it As Long, so it is returned in 64 bits.
+ * wrapping as the 32-bit DWORD count does.
  * Built as stubs/libkernel32.so: gcc -shared -fPIC -o stubs/libkernel32.so stubs/kernel32.c
  */
 #include <stdint.h>
 #include <time.h>
 
-int64_t GetTickCount(void)
+uint32_t GetTickCount(void)
 {
     struct timespec now;
 

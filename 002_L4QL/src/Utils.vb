@@ -1,5 +1,5 @@
 Module Msec
-    Private Declare Function GetTickCount Lib "kernel32" () As Long
+    Private Declare Function GetTickCount Lib "kernel32" () As UInteger
     Public TmStart As Long
 
     Public Function gClock() As Long
