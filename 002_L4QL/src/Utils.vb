@@ -7,12 +7,12 @@ Module Msec
     End Function
 
     ''' <summary>
-    ''' Returns the milliseconds elapsed since Mark1, and 0 if the clock now reads lower than Mark1,
-    ''' so callers never see a negative value.
+    ''' Returns the milliseconds elapsed since Mark1. If the clock now reads lower than Mark1, the
+    ''' 32-bit tick count has wrapped since, so the count goes on across the wrap and is never negative.
     ''' </summary>
     Public Function TimeDiff(ByVal Mark1 As Long) As Long
         If Mark1 > gClock() Then
-            TimeDiff = 0
+            TimeDiff = gClock() + 4294967296L - Mark1
         Else
             TimeDiff = gClock() - Mark1
         End If

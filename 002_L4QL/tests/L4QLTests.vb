@@ -49,7 +49,7 @@ Public Class L4QLTests
 
     <Fact>
     Public Sub TimeDiffAndMsecDelayFollowTheClock()
-        Assert.Equal(0L, TimeDiff(gClock() + 100000))
+        Assert.InRange(TimeDiff(gClock() + 100000), 4294967296L - 100000, 4294967296L - 99950)
         Dim Mark1 As Long = gClock()
         msecDelay(0)
         Assert.True(TimeDiff(Mark1) < 50)
