@@ -47,8 +47,8 @@ namespace SolsaRio
                 try
                 {
                     if (m_ConnectionPoint == null) return;
-                    foreach (ILogosApplicationEvents_SinkHelper tmp in m_aEventSinkHelpers)
-                        m_ConnectionPoint.Unadvise(tmp.m_dwCookie);
+                    foreach (ILogosApplicationEvents_SinkHelper sink in m_aEventSinkHelpers)
+                        m_ConnectionPoint.Unadvise(sink.m_dwCookie);
                     Marshal.ReleaseComObject(m_ConnectionPoint);
                 }
                 catch (Exception)

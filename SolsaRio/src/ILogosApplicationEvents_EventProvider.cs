@@ -26,23 +26,17 @@ namespace SolsaRio
 
         private void Init()
         {
-            System.Runtime.InteropServices.ComTypes.IConnectionPoint tmp;
-            System.Runtime.InteropServices.ComTypes.IConnectionPointContainer cpc;
-            Guid g;
-
-            cpc = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)m_ConnectionPointContainer;
             // This is the IID of the outgoing interface whose connection point is requested.
             // FindConnectionPoint throws if the container has none for it.
-            byte[] local = { 0xB0, 0x79, 0x5, 0xD8, 0x69, 0xEB, 0x17, 0x42, 0xA1, 0x70, 0xF0, 0xBE, 0xC3, 0xB, 0x26, 0x72 };
-            g = new Guid(local);
-            cpc.FindConnectionPoint(ref g, out tmp);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)tmp;
+            byte[] iidBytes = { 0xB0, 0x79, 0x5, 0xD8, 0x69, 0xEB, 0x17, 0x42, 0xA1, 0x70, 0xF0, 0xBE, 0xC3, 0xB, 0x26, 0x72 };
+            Guid iid = new Guid(iidBytes);
+            m_ConnectionPointContainer.FindConnectionPoint(ref iid, out m_ConnectionPoint);
             // A fresh list is made each time the connection point is found again, because the last
             // remove sets the list to null.
             m_aEventSinkHelpers = new ArrayList();
         }
 
-        public void add_PanelOpened(ILogosApplicationEvents_PanelOpenedEventHandler a)
+        public void add_PanelOpened(ILogosApplicationEvents_PanelOpenedEventHandler handler)
         {
             // Every add and remove locks the same object, which guards both the sink list and the
             // connection point.
@@ -50,21 +44,19 @@ namespace SolsaRio
             {
                 // This connects lazily on the first subscription, and again after everything was
                 // removed.
-                if ((m_ConnectionPoint) == null) Init();
-                ILogosApplicationEvents_SinkHelper tmp = new SolsaRio.ILogosApplicationEvents_SinkHelper();
-                int cookie = 0;
+                if (m_ConnectionPoint == null) Init();
+                ILogosApplicationEvents_SinkHelper sink = new ILogosApplicationEvents_SinkHelper();
                 // Advise runs before the sink is stored. If it throws, nothing is added to the
                 // list.
-                m_ConnectionPoint.Advise((object)tmp, out cookie);
-                tmp.m_dwCookie = cookie;
+                m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
                 // Each call makes its own sink and cookie. Adding the same handler twice raises it
                 // twice and needs two removes.
-                tmp.m_PanelOpenedDelegate = a;
-                m_aEventSinkHelpers.Add((object)tmp);
+                sink.m_PanelOpenedDelegate = handler;
+                m_aEventSinkHelpers.Add(sink);
             }
         }
 
-        public void remove_PanelOpened(ILogosApplicationEvents_PanelOpenedEventHandler a)
+        public void remove_PanelOpened(ILogosApplicationEvents_PanelOpenedEventHandler handler)
         {
             lock (this)
             {
@@ -74,16 +66,16 @@ namespace SolsaRio
                 int aEventSinkHelperSize = m_aEventSinkHelpers.Count;
                 for (int i = 0; i < aEventSinkHelperSize; i++)
                 {
-                    ILogosApplicationEvents_SinkHelper tmp = (ILogosApplicationEvents_SinkHelper)m_aEventSinkHelpers[i];
+                    ILogosApplicationEvents_SinkHelper sink = (ILogosApplicationEvents_SinkHelper)m_aEventSinkHelpers[i];
                     // This uses delegate equality, meaning the same target and method. Sinks for
                     // other events have this field null and are skipped. A handler that is not
                     // found is ignored.
-                    if ((tmp.m_PanelOpenedDelegate != null) && tmp.m_PanelOpenedDelegate.Equals(a))
+                    if ((sink.m_PanelOpenedDelegate != null) && sink.m_PanelOpenedDelegate.Equals(handler))
                     {
                         // The sink leaves the list before Unadvise, so it is gone from the list
                         // even if Unadvise throws.
                         m_aEventSinkHelpers.RemoveAt(i);
-                        m_ConnectionPoint.Unadvise(tmp.m_dwCookie);
+                        m_ConnectionPoint.Unadvise(sink.m_dwCookie);
                         // A size of 1 means this was the last sink of any event. The connection
                         // point is released and both fields reset, so a later add reconnects
                         // through Init.
@@ -102,17 +94,15 @@ namespace SolsaRio
         /// <summary>
         /// This follows the same pattern as add_PanelOpened, but sets the PanelActivated field.
         /// </summary>
-        public void add_PanelActivated(ILogosApplicationEvents_PanelActivatedEventHandler a)
+        public void add_PanelActivated(ILogosApplicationEvents_PanelActivatedEventHandler handler)
         {
             lock (this)
             {
-                if ((m_ConnectionPoint) == null) Init();
-                ILogosApplicationEvents_SinkHelper tmp = new SolsaRio.ILogosApplicationEvents_SinkHelper();
-                int cookie = 0;
-                m_ConnectionPoint.Advise((object)tmp, out cookie);
-                tmp.m_dwCookie = cookie;
-                tmp.m_PanelActivatedDelegate = a;
-                m_aEventSinkHelpers.Add((object)tmp);
+                if (m_ConnectionPoint == null) Init();
+                ILogosApplicationEvents_SinkHelper sink = new ILogosApplicationEvents_SinkHelper();
+                m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
+                sink.m_PanelActivatedDelegate = handler;
+                m_aEventSinkHelpers.Add(sink);
             }
         }
 
@@ -120,7 +110,7 @@ namespace SolsaRio
         /// This works like remove_PanelOpened but matches the PanelActivated field. Removing the
         /// last sink of any event releases the connection point.
         /// </summary>
-        public void remove_PanelActivated(ILogosApplicationEvents_PanelActivatedEventHandler a)
+        public void remove_PanelActivated(ILogosApplicationEvents_PanelActivatedEventHandler handler)
         {
             lock (this)
             {
@@ -128,11 +118,11 @@ namespace SolsaRio
                 int aEventSinkHelperSize = m_aEventSinkHelpers.Count;
                 for (int i = 0; i < aEventSinkHelperSize; i++)
                 {
-                    ILogosApplicationEvents_SinkHelper tmp = (ILogosApplicationEvents_SinkHelper)m_aEventSinkHelpers[i];
-                    if ((tmp.m_PanelActivatedDelegate != null) && tmp.m_PanelActivatedDelegate.Equals(a))
+                    ILogosApplicationEvents_SinkHelper sink = (ILogosApplicationEvents_SinkHelper)m_aEventSinkHelpers[i];
+                    if ((sink.m_PanelActivatedDelegate != null) && sink.m_PanelActivatedDelegate.Equals(handler))
                     {
                         m_aEventSinkHelpers.RemoveAt(i);
-                        m_ConnectionPoint.Unadvise(tmp.m_dwCookie);
+                        m_ConnectionPoint.Unadvise(sink.m_dwCookie);
                         if (aEventSinkHelperSize == 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -148,24 +138,22 @@ namespace SolsaRio
         /// <summary>
         /// This follows the same pattern as add_PanelOpened, but sets the PanelChanged field.
         /// </summary>
-        public void add_PanelChanged(ILogosApplicationEvents_PanelChangedEventHandler a)
+        public void add_PanelChanged(ILogosApplicationEvents_PanelChangedEventHandler handler)
         {
             lock (this)
             {
-                if ((m_ConnectionPoint) == null) Init();
-                ILogosApplicationEvents_SinkHelper tmp = new SolsaRio.ILogosApplicationEvents_SinkHelper();
-                int cookie = 0;
-                m_ConnectionPoint.Advise((object)tmp, out cookie);
-                tmp.m_dwCookie = cookie;
-                tmp.m_PanelChangedDelegate = a;
-                m_aEventSinkHelpers.Add((object)tmp);
+                if (m_ConnectionPoint == null) Init();
+                ILogosApplicationEvents_SinkHelper sink = new ILogosApplicationEvents_SinkHelper();
+                m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
+                sink.m_PanelChangedDelegate = handler;
+                m_aEventSinkHelpers.Add(sink);
             }
         }
 
         /// <summary>
         /// This works like remove_PanelOpened but matches the PanelChanged field.
         /// </summary>
-        public void remove_PanelChanged(ILogosApplicationEvents_PanelChangedEventHandler a)
+        public void remove_PanelChanged(ILogosApplicationEvents_PanelChangedEventHandler handler)
         {
             lock (this)
             {
@@ -173,11 +161,11 @@ namespace SolsaRio
                 int aEventSinkHelperSize = m_aEventSinkHelpers.Count;
                 for (int i = 0; i < aEventSinkHelperSize; i++)
                 {
-                    ILogosApplicationEvents_SinkHelper tmp = (ILogosApplicationEvents_SinkHelper)m_aEventSinkHelpers[i];
-                    if ((tmp.m_PanelChangedDelegate != null) && tmp.m_PanelChangedDelegate.Equals(a))
+                    ILogosApplicationEvents_SinkHelper sink = (ILogosApplicationEvents_SinkHelper)m_aEventSinkHelpers[i];
+                    if ((sink.m_PanelChangedDelegate != null) && sink.m_PanelChangedDelegate.Equals(handler))
                     {
                         m_aEventSinkHelpers.RemoveAt(i);
-                        m_ConnectionPoint.Unadvise(tmp.m_dwCookie);
+                        m_ConnectionPoint.Unadvise(sink.m_dwCookie);
                         if (aEventSinkHelperSize == 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -193,24 +181,22 @@ namespace SolsaRio
         /// <summary>
         /// This follows the same pattern as add_PanelOpened, but sets the PanelClosed field.
         /// </summary>
-        public void add_PanelClosed(ILogosApplicationEvents_PanelClosedEventHandler a)
+        public void add_PanelClosed(ILogosApplicationEvents_PanelClosedEventHandler handler)
         {
             lock (this)
             {
-                if ((m_ConnectionPoint) == null) Init();
-                ILogosApplicationEvents_SinkHelper tmp = new SolsaRio.ILogosApplicationEvents_SinkHelper();
-                int cookie = 0;
-                m_ConnectionPoint.Advise((object)tmp, out cookie);
-                tmp.m_dwCookie = cookie;
-                tmp.m_PanelClosedDelegate = a;
-                m_aEventSinkHelpers.Add((object)tmp);
+                if (m_ConnectionPoint == null) Init();
+                ILogosApplicationEvents_SinkHelper sink = new ILogosApplicationEvents_SinkHelper();
+                m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
+                sink.m_PanelClosedDelegate = handler;
+                m_aEventSinkHelpers.Add(sink);
             }
         }
 
         /// <summary>
         /// This works like remove_PanelOpened but matches the PanelClosed field.
         /// </summary>
-        public void remove_PanelClosed(ILogosApplicationEvents_PanelClosedEventHandler a)
+        public void remove_PanelClosed(ILogosApplicationEvents_PanelClosedEventHandler handler)
         {
             lock (this)
             {
@@ -218,11 +204,11 @@ namespace SolsaRio
                 int aEventSinkHelperSize = m_aEventSinkHelpers.Count;
                 for (int i = 0; i < aEventSinkHelperSize; i++)
                 {
-                    ILogosApplicationEvents_SinkHelper tmp = (ILogosApplicationEvents_SinkHelper)m_aEventSinkHelpers[i];
-                    if ((tmp.m_PanelClosedDelegate != null) && tmp.m_PanelClosedDelegate.Equals(a))
+                    ILogosApplicationEvents_SinkHelper sink = (ILogosApplicationEvents_SinkHelper)m_aEventSinkHelpers[i];
+                    if ((sink.m_PanelClosedDelegate != null) && sink.m_PanelClosedDelegate.Equals(handler))
                     {
                         m_aEventSinkHelpers.RemoveAt(i);
-                        m_ConnectionPoint.Unadvise(tmp.m_dwCookie);
+                        m_ConnectionPoint.Unadvise(sink.m_dwCookie);
                         if (aEventSinkHelperSize == 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -238,24 +224,22 @@ namespace SolsaRio
         /// <summary>
         /// This follows the same pattern as add_PanelOpened, but sets the Exiting field.
         /// </summary>
-        public void add_Exiting(ILogosApplicationEvents_ExitingEventHandler a)
+        public void add_Exiting(ILogosApplicationEvents_ExitingEventHandler handler)
         {
             lock (this)
             {
-                if ((m_ConnectionPoint) == null) Init();
-                ILogosApplicationEvents_SinkHelper tmp = new SolsaRio.ILogosApplicationEvents_SinkHelper();
-                int cookie = 0;
-                m_ConnectionPoint.Advise((object)tmp, out cookie);
-                tmp.m_dwCookie = cookie;
-                tmp.m_ExitingDelegate = a;
-                m_aEventSinkHelpers.Add((object)tmp);
+                if (m_ConnectionPoint == null) Init();
+                ILogosApplicationEvents_SinkHelper sink = new ILogosApplicationEvents_SinkHelper();
+                m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
+                sink.m_ExitingDelegate = handler;
+                m_aEventSinkHelpers.Add(sink);
             }
         }
 
         /// <summary>
         /// This works like remove_PanelOpened but matches the Exiting field.
         /// </summary>
-        public void remove_Exiting(ILogosApplicationEvents_ExitingEventHandler a)
+        public void remove_Exiting(ILogosApplicationEvents_ExitingEventHandler handler)
         {
             lock (this)
             {
@@ -263,11 +247,11 @@ namespace SolsaRio
                 int aEventSinkHelperSize = m_aEventSinkHelpers.Count;
                 for (int i = 0; i < aEventSinkHelperSize; i++)
                 {
-                    ILogosApplicationEvents_SinkHelper tmp = (ILogosApplicationEvents_SinkHelper)m_aEventSinkHelpers[i];
-                    if ((tmp.m_ExitingDelegate != null) && tmp.m_ExitingDelegate.Equals(a))
+                    ILogosApplicationEvents_SinkHelper sink = (ILogosApplicationEvents_SinkHelper)m_aEventSinkHelpers[i];
+                    if ((sink.m_ExitingDelegate != null) && sink.m_ExitingDelegate.Equals(handler))
                     {
                         m_aEventSinkHelpers.RemoveAt(i);
-                        m_ConnectionPoint.Unadvise(tmp.m_dwCookie);
+                        m_ConnectionPoint.Unadvise(sink.m_dwCookie);
                         if (aEventSinkHelperSize == 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -284,9 +268,9 @@ namespace SolsaRio
         /// The cast throws if the object lacks IConnectionPointContainer. Nothing connects until
         /// the first add.
         /// </summary>
-        public ILogosApplicationEvents_EventProvider(Object a)
+        public ILogosApplicationEvents_EventProvider(Object connectionPointContainer)
         {
-            m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)a;
+            m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)connectionPointContainer;
         }
 
         public void Dispose()

@@ -17,36 +17,36 @@ namespace SolsaRio
         public int m_dwCookie;
         public ILogosApplicationEvents_PanelOpenedEventHandler m_PanelOpenedDelegate;
 
-        public void PanelOpened(object a)
+        public void PanelOpened(object Panel)
         {
             // The field is copied to a local so that clearing it between the null test and the
             // call cannot lead to a call on null.
             ILogosApplicationEvents_PanelOpenedEventHandler handler = m_PanelOpenedDelegate;
-            if (handler != null) handler(a);
+            if (handler != null) handler(Panel);
         }
 
         public ILogosApplicationEvents_PanelActivatedEventHandler m_PanelActivatedDelegate;
 
-        public void PanelActivated(object a)
+        public void PanelActivated(object Panel)
         {
             ILogosApplicationEvents_PanelActivatedEventHandler handler = m_PanelActivatedDelegate;
-            if (handler != null) handler(a);
+            if (handler != null) handler(Panel);
         }
 
         public ILogosApplicationEvents_PanelChangedEventHandler m_PanelChangedDelegate;
 
-        public void PanelChanged(object a, object b)
+        public void PanelChanged(object Panel, object Hint)
         {
             ILogosApplicationEvents_PanelChangedEventHandler handler = m_PanelChangedDelegate;
-            if (handler != null) handler(a, b);
+            if (handler != null) handler(Panel, Hint);
         }
 
         public ILogosApplicationEvents_PanelClosedEventHandler m_PanelClosedDelegate;
 
-        public void PanelClosed(object a)
+        public void PanelClosed(object Panel)
         {
             ILogosApplicationEvents_PanelClosedEventHandler handler = m_PanelClosedDelegate;
-            if (handler != null) handler(a);
+            if (handler != null) handler(Panel);
         }
 
         public ILogosApplicationEvents_ExitingEventHandler m_ExitingDelegate;
